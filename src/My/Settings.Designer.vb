@@ -43,6 +43,15 @@ Namespace My
                 Return defaultInstance
             End Get
         End Property
+        
+        <Global.System.Configuration.ApplicationScopedSettingAttribute(),  _
+         Global.System.Diagnostics.DebuggerNonUserCodeAttribute(),  _
+         Global.System.Configuration.DefaultSettingValueAttribute("http://localhost:8085/")>  _
+        Public ReadOnly Property RegistrationServer() As String
+            Get
+                Return CType(Me("RegistrationServer"),String)
+            End Get
+        End Property
     End Class
 End Namespace
 
